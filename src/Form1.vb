@@ -14,6 +14,10 @@ Public Class Form1
         Dim zip As Shell32.Folder = shl.NameSpace(zipFile)
         Dim dir As Shell32.Folder = shl.NameSpace(destination)
         dir.CopyHere(zip.Items)
+        ' CopyHere returns before the shell has written the items, so wait until they are all there.
+        Do While dir.Items.Count < zip.Items.Count
+            Threading.Thread.Sleep(100)
+        Loop
         shl = Nothing
     End Sub
     Public Sub DesktopLNK()
@@ -183,6 +187,11 @@ Public Class Form1
         ' Uninstall depends on the folder existing, not on the exe. File.Delete does not throw for
         ' a missing file, so shortcuts that were never made do no harm.
         If System.IO.Directory.Exists(strProgramFiles & "\Chaneru") Then
+            ' Deleting under Program Files needs administrator rights, as installing does.
+            If ARPSAUAC.IsAdmin() = False Then 'checks to see if we have admin privaliges
+                MsgBox("Error!, you need to elevate the privilege to administrator. Try again.")
+                Exit Sub
+            End If
             System.IO.Directory.Delete(strProgramFiles & "\Chaneru\", True)
             'Delete Desktop shortcut
             System.IO.File.Delete(My.Computer.FileSystem.SpecialDirectories.Desktop & "\" & "Chaneru" & ".lnk")

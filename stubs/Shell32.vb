@@ -25,9 +25,12 @@ Namespace Shell32
             Return New FolderItems(path)
         End Function
 
-        ''' <summary>Copies the items into this folder, each folder with all it holds.</summary>
+        ''' <summary>
+        ''' Copies the items into this folder, each folder with all it holds. As in the shell, the
+        ''' copy runs in the background and this returns before it ends.
+        ''' </summary>
         Public Sub CopyHere(ByVal items As FolderItems)
-            ZipFile.ExtractToDirectory(items.Source, path)
+            Threading.Tasks.Task.Run(Sub() ZipFile.ExtractToDirectory(items.Source, path))
         End Sub
     End Class
 
@@ -37,6 +40,16 @@ Namespace Shell32
         Friend Sub New(ByVal source As String)
             Me.Source = source
         End Sub
+
+        ''' <summary>How many top-level items the folder or zip holds now.</summary>
+        Public ReadOnly Property Count As Integer
+            Get
+                If Directory.Exists(Source) Then Return Directory.GetFileSystemEntries(Source).Length
+                Using archive = ZipFile.OpenRead(Source)
+                    Return archive.Entries.Select(Function(entry) entry.FullName.Split("/"c)(0)).Distinct().Count()
+                End Using
+            End Get
+        End Property
     End Class
 
 End Namespace

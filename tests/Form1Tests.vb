@@ -130,7 +130,7 @@ Public Class Form1Tests
         Assert.StartsWith("You have not selected a valid zip", Click(form.Install1).Single())
         Assert.False(Directory.Exists(InstallFolder))
 
-        form.TextBox1.Text = MakeZip("Chaneru-nested.zip", "Chaneru/Chaneru.exe")
+        form.TextBox1.Text = MakeZip("Chaneru-nested.zip", "Chaneru/Chaneru.exe", "readme.txt")
         Assert.StartsWith("Chaneru.exe does not exsist", Click(form.Install1).Single())
         Assert.False(Directory.Exists(InstallFolder))
 
