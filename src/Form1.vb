@@ -37,15 +37,13 @@ Public Class Form1
         'End Parameters
         ' Using WSH to create a shortcut 
         Dim shell As New IWshRuntimeLibrary.WshShell
-        Dim fso As New FileSystemObject
         Dim Target As String = strProgramFiles & "\Chaneru\chaneru.exe"
         ' This shortcut path is rebuilt in Uninstall1_Click and DelDeskLnk_Click, so all three
         ' must stay the same.
         Dim shortcutPath As String = My.Computer.FileSystem.SpecialDirectories.Desktop & "\" & "Chaneru" & ".lnk"
-        Dim arguments As String = Param
         Dim shortcut As IWshRuntimeLibrary.WshShortcut = CType(shell.CreateShortcut(shortcutPath), IWshRuntimeLibrary.WshShortcut)
         shortcut.TargetPath = Target
-        shortcut.Arguments = arguments
+        shortcut.Arguments = Param
         ' Save overwrites any existing shortcut at this path, so recreating it replaces the old
         ' options.
         shortcut.Save()
@@ -65,15 +63,13 @@ Public Class Form1
         'End Parameters
         ' Using Shell to create a shortcut 
         Dim shell As New IWshRuntimeLibrary.WshShell
-        Dim fso As New FileSystemObject
         Dim Target As String = strProgramFiles & "\Chaneru\chaneru.exe"
         ' This path is rebuilt in Uninstall1_Click and DelStartLnk_Click, so all three must stay
         ' the same.
         Dim shortcutPath As String = Environment.GetFolderPath(Environment.SpecialFolder.Startup) & "\" & "Chaneru" & ".lnk"
-        Dim arguments As String = Param
         Dim shortcut As IWshRuntimeLibrary.WshShortcut = CType(shell.CreateShortcut(shortcutPath), IWshRuntimeLibrary.WshShortcut)
         shortcut.TargetPath = Target
-        shortcut.Arguments = arguments
+        shortcut.Arguments = Param
         shortcut.Save()
     End Sub
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -114,11 +110,10 @@ Public Class Form1
             Exit Sub
         End If
 
-        Dim strFileName1 As String = TextBox1.Text
         ' The destination folder must exist before ExtractZip runs, because Shell.NameSpace
         ' returns Nothing for a folder that is not there.
         My.Computer.FileSystem.CreateDirectory(strProgramFiles & "\Chaneru")
-        ExtractZip(strFileName1, strProgramFiles & "\Chaneru")
+        ExtractZip(strFileName, strProgramFiles & "\Chaneru")
 
         ' CopyHere copies the archive's top-level items, so an archive that keeps the exe inside a
         ' subfolder fails this check. The partly extracted folder is then removed so the next
@@ -245,8 +240,6 @@ Public Class Form1
 
     End Sub
     Private Sub DelStartLnk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DelStartLnk.Click
-        Dim strProgramFiles As String = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
-
         If System.IO.File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.Startup) & "\" & "Chaneru" & ".lnk") = False Then 'Checks to see if the Link exsists
             MessageBox.Show("Startup Link does not exist" & vbCrLf & _
             "Cannot Delete")
@@ -260,8 +253,6 @@ Public Class Form1
 
     End Sub
     Private Sub DelDeskLnk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DelDeskLnk.Click
-        Dim strProgramFiles As String = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
-
         If System.IO.File.Exists(My.Computer.FileSystem.SpecialDirectories.Desktop & "\" & "Chaneru" & ".lnk") = False Then 'Checks to see if the Shortcut exsists
             MessageBox.Show("Desktop Shortcut does not exist" & vbCrLf & _
             "Cannot Delete")

@@ -27,7 +27,4 @@ Namespace IWshRuntimeLibrary
         End Sub
     End Class
 
-    Public Class FileSystemObject
-    End Class
-
 End Namespace
