@@ -42,7 +42,7 @@ Partial Class Form1
         Me.CheckBox9 = New System.Windows.Forms.CheckBox
         Me.CheckBox10 = New System.Windows.Forms.CheckBox
         Me.CheckBox11 = New System.Windows.Forms.CheckBox
-        Me.ReStrartLnk = New System.Windows.Forms.Button
+        Me.ReStartLnk = New System.Windows.Forms.Button
         Me.ReDeskLnk = New System.Windows.Forms.Button
         Me.DelStartLnk = New System.Windows.Forms.Button
         Me.DelDeskLnk = New System.Windows.Forms.Button
@@ -249,14 +249,14 @@ Partial Class Form1
         Me.CheckBox11.Text = "Create Desktop Shortcut"
         Me.CheckBox11.UseVisualStyleBackColor = True
         '
-        'ReStrartLnk
+        'ReStartLnk
         '
-        Me.ReStrartLnk.Location = New System.Drawing.Point(14, 246)
-        Me.ReStrartLnk.Name = "ReStrartLnk"
-        Me.ReStrartLnk.Size = New System.Drawing.Size(150, 23)
-        Me.ReStrartLnk.TabIndex = 15
-        Me.ReStrartLnk.Text = "Recreate Startup Link"
-        Me.ReStrartLnk.UseVisualStyleBackColor = True
+        Me.ReStartLnk.Location = New System.Drawing.Point(14, 246)
+        Me.ReStartLnk.Name = "ReStartLnk"
+        Me.ReStartLnk.Size = New System.Drawing.Size(150, 23)
+        Me.ReStartLnk.TabIndex = 15
+        Me.ReStartLnk.Text = "Recreate Startup Link"
+        Me.ReStartLnk.UseVisualStyleBackColor = True
         '
         'ReDeskLnk
         '
@@ -326,7 +326,7 @@ Partial Class Form1
         Me.Controls.Add(Me.DelDeskLnk)
         Me.Controls.Add(Me.DelStartLnk)
         Me.Controls.Add(Me.ReDeskLnk)
-        Me.Controls.Add(Me.ReStrartLnk)
+        Me.Controls.Add(Me.ReStartLnk)
         Me.Controls.Add(Me.CheckBox11)
         Me.Controls.Add(Me.CheckBox12)
         Me.Controls.Add(Me.GroupBox2)
@@ -365,7 +365,7 @@ Partial Class Form1
     Friend WithEvents CheckBox10 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox11 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox12 As System.Windows.Forms.CheckBox
-    Friend WithEvents ReStrartLnk As System.Windows.Forms.Button
+    Friend WithEvents ReStartLnk As System.Windows.Forms.Button
     Friend WithEvents ReDeskLnk As System.Windows.Forms.Button
     Friend WithEvents DelStartLnk As System.Windows.Forms.Button
     Friend WithEvents DelDeskLnk As System.Windows.Forms.Button

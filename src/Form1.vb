@@ -219,7 +219,7 @@ Public Class Form1
         MessageBox.Show("The Desktop Shortcut has been created")
 
     End Sub
-    Private Sub ReStrartLnk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReStrartLnk.Click
+    Private Sub ReStartLnk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReStartLnk.Click
         Dim strProgramFiles As String = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
 
         If System.IO.File.Exists(strProgramFiles & "\Chaneru\Chaneru.exe") = False Then 'Checks to see if Chaneru is installed
@@ -269,7 +269,7 @@ Public Class Form1
         Dim strProgramFiles As String = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
         Dim strPersonal As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
         ' For example, "C:" and "\Users\name" combine to "C:\Users\name".
-        Dim myRoku As String = Environ("HOMEDRIVE") & Environ("HOMEPATH")
+        Dim strHome As String = Environ("HOMEDRIVE") & Environ("HOMEPATH")
         ' Settings are only removed once the server files are gone.
         If System.IO.File.Exists(strProgramFiles & "\Chaneru\Chaneru.exe") Then 'Checks to see if Chaneru is installed
             MessageBox.Show("Chaneru is still installed" & vbCrLf & _
@@ -285,7 +285,7 @@ Public Class Form1
                 MessageBox.Show("The My Roku Folder has been deleted")
             End If
         Else
-            If System.IO.Directory.Exists(myRoku & "\My Roku") = False Then 'Checks to see if My Roku exsists
+            If System.IO.Directory.Exists(strHome & "\My Roku") = False Then 'Checks to see if My Roku exsists
                 MessageBox.Show("My Roku Folder does not exist" & vbCrLf & _
                 "Cannot Delete")
                 Exit Sub
@@ -293,7 +293,7 @@ Public Class Form1
 
             If MessageBox.Show("You are about to Delete the My Roku Folder." & vbCrLf & "You cannot undo this action." & vbCrLf & _
             " Click NO to STOP." & vbCrLf & " Click YES to DELETE.", "Confirm Delete", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, MessageBoxOptions.ServiceNotification) = Windows.Forms.DialogResult.Yes Then
-                System.IO.Directory.Delete(myRoku & "\My Roku", True)
+                System.IO.Directory.Delete(strHome & "\My Roku", True)
                 MessageBox.Show("The My Roku Folder has been deleted")
             End If
         End If

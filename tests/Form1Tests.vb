@@ -193,7 +193,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub Recreate_WritesEachLinkAgainOnlyWhenInstalled()
-        For Each button In {form.ReDeskLnk, form.ReStrartLnk}
+        For Each button In {form.ReDeskLnk, form.ReStartLnk}
             Assert.StartsWith("Chaneru is not installed", Click(button).Single())
         Next
         Assert.False(File.Exists(DesktopLink))
@@ -204,7 +204,7 @@ Public Class Form1Tests
         form.CheckBox11.Checked = False
         form.CheckBox12.Checked = False
         Assert.Equal({"The Desktop Shortcut has been created"}, Click(form.ReDeskLnk))
-        Assert.Equal({"The Startup Link has been created"}, Click(form.ReStrartLnk))
+        Assert.Equal({"The Startup Link has been created"}, Click(form.ReStartLnk))
         Assert.Equal({Target, ""}, File.ReadAllLines(DesktopLink))
         Assert.Equal({Target, "-sm"}, File.ReadAllLines(StartupLink))
     End Sub
